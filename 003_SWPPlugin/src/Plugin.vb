@@ -56,7 +56,7 @@ Public Class Plugin
             Return arr
         End Get
     End Property
-    Public Sub ReadConditions()
+    Public Sub ReadConditions() Implements SWPPlugin.IPlugin.ReadConditions
         ' Clearing first means a missing settings file leaves no rules, while CityCode keeps
         ' whatever value it had before.
         Dim path As String = [Shared].PluginsSettingsPath & "SWPPlugin_Weather.xml"
@@ -160,24 +160,24 @@ Public Class Plugin
                         winner = item
                         Exit For
                     End If
-                Case IPlugin.ICondition.CompareAction.LesserOrEqual
+                Case IPlugin.ICondition.CompareAction.LessOrEqual
                     ' CInt rounds to the nearest even integer on .5, so "21.5" becomes 22 and
                     ' "22.5" becomes 22; non-numeric text throws InvalidCastException.
                     If CInt(readedweather.Value) <= CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
-                Case IPlugin.ICondition.CompareAction.LesserThan
+                Case IPlugin.ICondition.CompareAction.LessThan
                     If CInt(readedweather.Value) < CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
-                Case IPlugin.ICondition.CompareAction.GreatEqual
+                Case IPlugin.ICondition.CompareAction.MoreOrEqual
                     If CInt(readedweather.Value) >= CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
-                Case IPlugin.ICondition.CompareAction.GreatThan
+                Case IPlugin.ICondition.CompareAction.MoreThan
                     If CInt(readedweather.Value) > CInt(item.Value) Then
                         winner = item
                         Exit For

@@ -88,6 +88,44 @@ Public Class PropertySheet
         If Not myweatherPrep Is Nothing Then Me.pnlWeather.Controls.Add(myweatherPrep) : myweatherPrep.SendToBack()
         Reader.Close()
     End Sub
+    Public Sub SaveData() Implements SWPPlugin.IPropertySheet.SaveData
+        ' Written in the form ReadData and Plugin.ReadConditions read. The rows go out in the
+        ' order of pnlWeather's controls, the order in which ReadData adds them back.
+        Dim Writer As New XmlTextWriter(SWPPlugin.Shared.PluginsSettingsPath & "SWPPlugin_Weather.xml", System.Text.Encoding.UTF8)
+        Writer.Formatting = Formatting.Indented
+        Writer.WriteStartDocument()
+        Writer.WriteStartElement("PluginSettings")
+        Writer.WriteAttributeString("CityCode", txtCityCode.Text)
+        For Each myweather As WeatherControl In Me.pnlWeather.Controls
+            Writer.WriteStartElement("Weather")
+            Writer.WriteStartElement("Condition")
+            Writer.WriteAttributeString("Property", myweather.cndWeather.Property)
+            Writer.WriteAttributeString("CompareAction", CInt(myweather.cndWeather.Action).ToString)
+            Writer.WriteAttributeString("Value", myweather.cndWeather.Value)
+            Writer.WriteAttributeString("Value2", myweather.cndWeather.Value2)
+            Writer.WriteEndElement()
+            ' Image goes before Aero: reading a wallpaper replaces the custom colour with the
+            ' image's, and Aero then sets the saved one again.
+            Writer.WriteStartElement("Image")
+            Writer.WriteAttributeString("File", myweather.fileWeather.Wallpaper)
+            Writer.WriteEndElement()
+            With myweather.fileWeather.Options
+                Writer.WriteStartElement("Aero")
+                Writer.WriteAttributeString("UseAeroColorization", .UseAeroColorization.ToString)
+                Writer.WriteAttributeString("UseCustomColor", .UseCustomColor.ToString)
+                Writer.WriteAttributeString("GlassCustomColor", .GlassCustomColor.R & ";" & .GlassCustomColor.G & ";" & .GlassCustomColor.B)
+                Writer.WriteAttributeString("UseRandomColors", .UseRandomColors.ToString)
+                Writer.WriteAttributeString("UseImageColor", .UseImageColor.ToString)
+                Writer.WriteAttributeString("Opacity", .Opacity.ToString)
+                Writer.WriteAttributeString("Saturation", .Saturation.ToString)
+                Writer.WriteAttributeString("Brightness", .Brightness.ToString)
+                Writer.WriteEndElement()
+            End With
+            Writer.WriteEndElement()
+        Next
+        Writer.WriteEndElement()
+        Writer.Close()
+    End Sub
     Private Function PrepareWeatherControl(ByVal [Property] As String, ByVal itm As WeatherControl) As WeatherControl
         ' & binds looser than +, so the count is added first: with 2 controls the name is
         ' "weather3".
@@ -98,14 +136,14 @@ Public Class PropertySheet
                 itm.Property = "Temperature"
                 itm.ListMode = False
                 Dim actions As New List(Of SWPPlugin.IPlugin.ICondition.CompareAction)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigher)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigherOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLower)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLowerOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEquals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsBetween)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsNotBetween)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equal)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Between)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotBetween)
                 itm.Actions = actions
                 ' Default range for a new condition, 0 to 30, used for the single value and
                 ' between checks.
@@ -116,14 +154,14 @@ Public Class PropertySheet
                 itm.Property = "Pressure"
                 itm.ListMode = False
                 Dim actions As New List(Of SWPPlugin.IPlugin.ICondition.CompareAction)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigher)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigherOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLower)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLowerOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEquals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsBetween)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsNotBetween)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equal)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Between)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotBetween)
                 itm.Actions = actions
                 itm.EditValue = 900
                 itm.EditValue2 = 1000
@@ -132,14 +170,14 @@ Public Class PropertySheet
                 itm.Property = "Humidity"
                 itm.ListMode = False
                 Dim actions As New List(Of SWPPlugin.IPlugin.ICondition.CompareAction)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigher)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigherOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLower)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLowerOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEquals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsBetween)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsNotBetween)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equal)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Between)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotBetween)
                 itm.Actions = actions
                 itm.EditValue = 80
                 itm.EditValue2 = 100
@@ -148,8 +186,8 @@ Public Class PropertySheet
                 itm.Property = "Conditions"
                 itm.ListMode = True
                 Dim actions As New List(Of SWPPlugin.IPlugin.ICondition.CompareAction)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEquals)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equal)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEqual)
                 itm.Actions = actions
                 Dim vals As New List(Of SWPPlugin.ConditionControl.ConditionValue)
                 ' The first argument is the translated text shown; the second is the value stored
@@ -166,11 +204,11 @@ Public Class PropertySheet
                 itm.Property = "Wind Direction"
                 itm.ListMode = True
                 Dim actions As New List(Of SWPPlugin.IPlugin.ICondition.CompareAction)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEquals)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equal)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEqual)
                 itm.Actions = actions
                 Dim vals As New List(Of SWPPlugin.ConditionControl.ConditionValue)
-                vals.Add(New SWPPlugin.ConditionControl.ConditionValue(MyLanguage.Entry("North").DisplayName, "Notrh"))
+                vals.Add(New SWPPlugin.ConditionControl.ConditionValue(MyLanguage.Entry("North").DisplayName, "North"))
                 vals.Add(New SWPPlugin.ConditionControl.ConditionValue(MyLanguage.Entry("South").DisplayName, "South"))
                 vals.Add(New SWPPlugin.ConditionControl.ConditionValue(MyLanguage.Entry("West").DisplayName, "West"))
                 vals.Add(New SWPPlugin.ConditionControl.ConditionValue(MyLanguage.Entry("East").DisplayName, "East"))
@@ -185,14 +223,14 @@ Public Class PropertySheet
                 itm.Property = "Wind Speed"
                 itm.ListMode = False
                 Dim actions As New List(Of SWPPlugin.IPlugin.ICondition.CompareAction)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigher)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsHigherOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLower)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsLowerOrEqual)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEquals)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsBetween)
-                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.IsNotBetween)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Equal)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.MoreOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessThan)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.LessOrEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotEqual)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.Between)
+                actions.Add(SWPPlugin.IPlugin.ICondition.CompareAction.NotBetween)
                 itm.Actions = actions
                 itm.EditValue = 5
                 itm.EditValue2 = 10

@@ -1,7 +1,7 @@
 Imports SWPPlugin
 Imports SWPPlugin.ConditionControl
-Imports SWPPlugin.IPlugin
-Imports SWPPlugin.IPlugin.ICondition
+Imports GlassColorizationOptions = SWPPlugin.IPlugin.GlassColorizationOptions
+Imports CompareAction = SWPPlugin.IPlugin.ICondition.CompareAction
 Imports ComponentFactory.Krypton.Toolkit
 Public Class WeatherControl
     ''' <summary>
