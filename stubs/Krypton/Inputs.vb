@@ -17,8 +17,6 @@ Public Class KryptonTextBox
         Dim cmd As New Button
         cmd.Dock = DockStyle.Right
         cmd.Width = 18
-        cmd.FlatStyle = FlatStyle.Flat
-        cmd.FlatAppearance.BorderSize = 0
         cmd.Cursor = Cursors.Default
         cmd.Image = spec.Image
         cmd.TabStop = False
