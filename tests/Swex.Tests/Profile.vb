@@ -2,7 +2,8 @@ Imports System.IO
 
 ''' <summary>
 ''' Points the local application data folder (XDG_DATA_HOME under Mono) at a new temporary folder,
-''' so tests never touch the real profile.
+''' so tests never touch the real profile, and starts the program's and the plug-ins' languages
+''' anew.
 ''' </summary>
 Public Module Profile
 
@@ -10,8 +11,23 @@ Public Module Profile
         Dim folder As String = Path.Combine(Path.GetTempPath(), "swex-tests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", folder)
+        SWPPlugin.Globals.MyLanguage = New BellaNor.Swex.LanguageController.LanguageController()
+        Swex.Main.MyLanguage = New BellaNor.Swex.LanguageController.LanguageController()
         Return folder
     End Function
+
+    ''' <summary>
+    ''' The program's language files in the profile, and English as the chosen language, as the
+    ''' program's first start leaves them.
+    ''' </summary>
+    Public Sub UseEnglish(ByVal folder As String)
+        For Each source As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "Languages"), "*.xml", SearchOption.AllDirectories)
+            Dim target As String = Path.Combine(LanguagesFolder(folder), source.Substring(Path.Combine(Application.StartupPath, "Languages").Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(source, target)
+        Next
+        File.WriteAllText(SWPPlugin.Shared.PluginsSettingsPath & "SmartWallpaper.xml", "<ApplicationSettings><Language Name=""English""/></ApplicationSettings>")
+    End Sub
 
     Public Sub Remove(ByVal folder As String)
         Directory.Delete(folder, True)
