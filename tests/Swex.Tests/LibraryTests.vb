@@ -4,20 +4,27 @@ Imports SWPPlugin
 Imports Xunit
 Imports CompareAction = SWPPlugin.IPlugin.ICondition.CompareAction
 
-Public Class ConditionControlTests
+''' <summary>
+''' A library control in a shown form, with a profile of its own.
+''' </summary>
+Public MustInherit Class HostedControlTest(Of T As {Control, New})
     Implements IDisposable
 
-    Private ReadOnly _profile As String = Profile.UseNew()
-    Private ReadOnly _condition As New ConditionControl
-    Private ReadOnly _form As Form = Ui.Host(_condition)
+    Protected ReadOnly _profile As String = Profile.UseNew()
+    Protected ReadOnly _control As New T
+    Private ReadOnly _form As Form = Ui.Host(_control)
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _form.Dispose()
         Profile.Remove(_profile)
     End Sub
+End Class
+
+Public Class ConditionControlTests
+    Inherits HostedControlTest(Of ConditionControl)
 
     Private Sub Choose(ByVal action As CompareAction)
-        Dim menu As KryptonContextMenu = Ui.Member(Of KryptonContextMenu)(_condition, "cmnuActions")
+        Dim menu As KryptonContextMenu = Ui.Member(Of KryptonContextMenu)(_control, "cmnuActions")
         For Each item As KryptonContextMenuItem In DirectCast(menu.Items(0), KryptonContextMenuItems).Items
             If CType(item.Tag, CompareAction) = action Then item.PerformClick()
         Next
@@ -25,15 +32,15 @@ Public Class ConditionControlTests
 
     <Fact>
     Public Sub OnlyTheRangeActionsShowTheSecondValue()
-        _condition.Actions = New List(Of CompareAction) From {CompareAction.Equal, CompareAction.MoreThan, CompareAction.Between, CompareAction.NotBetween}
-        Dim secondValue As KryptonLinkLabel = Ui.Find(Of KryptonLinkLabel)(_condition, "lnkValue2")
-        Dim andLabel As KryptonLabel = Ui.Find(Of KryptonLabel)(_condition, "lblAnd")
+        _control.Actions = New List(Of CompareAction) From {CompareAction.Equal, CompareAction.MoreThan, CompareAction.Between, CompareAction.NotBetween}
+        Dim secondValue As KryptonLinkLabel = Ui.Find(Of KryptonLinkLabel)(_control, "lnkValue2")
+        Dim andLabel As KryptonLabel = Ui.Find(Of KryptonLabel)(_control, "lblAnd")
 
         Choose(CompareAction.Between)
-        Assert.Equal(CompareAction.Between, _condition.Action)
+        Assert.Equal(CompareAction.Between, _control.Action)
         Assert.True(secondValue.Visible And andLabel.Visible)
         Choose(CompareAction.MoreThan)
-        Assert.Equal(CompareAction.MoreThan, _condition.Action)
+        Assert.Equal(CompareAction.MoreThan, _control.Action)
         Assert.False(secondValue.Visible Or andLabel.Visible)
         Choose(CompareAction.NotBetween)
         Assert.True(secondValue.Visible And andLabel.Visible)
@@ -41,107 +48,80 @@ Public Class ConditionControlTests
 
     <Fact>
     Public Sub InListModeTheValueIsTheChosenItemsEditValue()
-        _condition.ListMode = True
-        _condition.Values = New List(Of ConditionControl.ConditionValue) From {
+        _control.ListMode = True
+        _control.Values = New List(Of ConditionControl.ConditionValue) From {
             New ConditionControl.ConditionValue("Clear sky", "Clear"), New ConditionControl.ConditionValue("Grey", "Overcast")}
-        Dim list As KryptonComboBox = Ui.Find(Of KryptonComboBox)(_condition, "cboValue")
+        Dim list As KryptonComboBox = Ui.Find(Of KryptonComboBox)(_control, "cboValue")
 
-        _condition.Value = "Overcast"
+        _control.Value = "Overcast"
         Assert.Equal("Grey", list.Text)
-        Assert.Equal("Overcast", _condition.Value)
-        _condition.Value = "Hail"
+        Assert.Equal("Overcast", _control.Value)
+        _control.Value = "Hail"
         Assert.Equal(-1, list.SelectedIndex)
-        Assert.Equal(String.Empty, _condition.Value)
+        Assert.Equal(String.Empty, _control.Value)
     End Sub
 End Class
 
 Public Class GlassColorControllerTests
-    Implements IDisposable
-
-    Private ReadOnly _profile As String = Profile.UseNew()
-    Private ReadOnly _glass As New GlassColorController
-    Private ReadOnly _form As Form = Ui.Host(_glass)
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _form.Dispose()
-        Profile.Remove(_profile)
-    End Sub
+    Inherits HostedControlTest(Of GlassColorController)
 
     <Fact>
     Public Sub OneColourSourceStaysChecked()
-        _glass.UseAeroColorization = True
-        Assert.True(_glass.UseCustomColor)
-        _glass.UseImageColor = True
-        Assert.False(_glass.UseCustomColor Or _glass.UseRandomColors)
-        _glass.UseRandomColors = True
-        Assert.False(_glass.UseCustomColor Or _glass.UseImageColor)
-        _glass.UseRandomColors = False
-        Assert.True(_glass.UseRandomColors)
+        _control.UseAeroColorization = True
+        Assert.True(_control.UseCustomColor)
+        _control.UseImageColor = True
+        Assert.False(_control.UseCustomColor Or _control.UseRandomColors)
+        _control.UseRandomColors = True
+        Assert.False(_control.UseCustomColor Or _control.UseImageColor)
+        _control.UseRandomColors = False
+        Assert.True(_control.UseRandomColors)
     End Sub
 
     <Fact>
     Public Sub LevelsOutside0To100AreRefused()
-        _glass.Opacity = 100
-        Assert.Throws(Of ArgumentException)(Sub() _glass.Opacity = 101)
-        Assert.Throws(Of ArgumentException)(Sub() _glass.Saturation = -1)
-        Assert.Throws(Of ArgumentException)(Sub() _glass.Brightness = 101)
-        Assert.Equal(100, _glass.Opacity)
+        _control.Opacity = 100
+        Assert.Throws(Of ArgumentException)(Sub() _control.Opacity = 101)
+        Assert.Throws(Of ArgumentException)(Sub() _control.Saturation = -1)
+        Assert.Throws(Of ArgumentException)(Sub() _control.Brightness = 101)
+        Assert.Equal(100, _control.Opacity)
     End Sub
 
     <Fact>
     Public Sub TheWallpaperGivesItsColour()
-        _glass.GlassCustomColor = Color.Black
-        _glass.Wallpaper = Ui.SolidImage(Path.Combine(_profile, "wall.bmp"), Color.FromArgb(40, 120, 200), Imaging.ImageFormat.Bmp)
-        Assert.Equal(Color.FromArgb(40, 120, 200).ToArgb(), _glass.GlassCustomColor.ToArgb())
+        _control.GlassCustomColor = Color.Black
+        _control.Wallpaper = Ui.SolidImage(Path.Combine(_profile, "wall.bmp"), Color.FromArgb(40, 120, 200), Imaging.ImageFormat.Bmp)
+        Assert.Equal(Color.FromArgb(40, 120, 200).ToArgb(), _control.GlassCustomColor.ToArgb())
     End Sub
 End Class
 
 Public Class FileSelectorTests
-    Implements IDisposable
-
-    Private ReadOnly _profile As String = Profile.UseNew()
-    Private ReadOnly _selector As New FileSelector
-    Private ReadOnly _form As Form = Ui.Host(_selector)
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _form.Dispose()
-        Profile.Remove(_profile)
-    End Sub
+    Inherits HostedControlTest(Of FileSelector)
 
     <Fact>
     Public Sub ShowsTheBareNameAndClears()
         Dim changes As Integer = 0
-        AddHandler _selector.FileChanged, Sub(sender, e) changes += 1
-        Dim shown As KryptonTextBox = Ui.Find(Of KryptonTextBox)(_selector, "txtFileName")
+        AddHandler _control.FileChanged, Sub(sender, e) changes += 1
+        Dim shown As KryptonTextBox = Ui.Find(Of KryptonTextBox)(_control, "txtFileName")
 
-        _selector.FileName = Path.Combine(_profile, "pictures", "sea.png")
+        _control.FileName = Path.Combine(_profile, "pictures", "sea.png")
         Assert.Equal("sea.png", shown.Text)
         Assert.Equal(1, changes)
-        _selector.cmdClear.PerformClick()
-        Assert.Equal(String.Empty, _selector.FileName)
+        _control.cmdClear.PerformClick()
+        Assert.Equal(String.Empty, _control.FileName)
         Assert.Equal(String.Empty, shown.Text)
     End Sub
 End Class
 
 Public Class ImageItemTests
-    Implements IDisposable
-
-    Private ReadOnly _profile As String = Profile.UseNew()
-    Private ReadOnly _item As New ImageItem
-    Private ReadOnly _form As Form = Ui.Host(_item)
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _form.Dispose()
-        Profile.Remove(_profile)
-    End Sub
+    Inherits HostedControlTest(Of ImageItem)
 
     <Fact>
     Public Sub OptionsComeBackAsSet()
         Dim options As New IPlugin.GlassColorizationOptions With {
             .UseAeroColorization = True, .UseRandomColors = True, .GlassCustomColor = Color.FromArgb(1, 2, 3),
             .Opacity = 30, .Saturation = 40, .Brightness = 50}
-        _item.Options = options
-        Dim read As IPlugin.GlassColorizationOptions = _item.Options
+        _control.Options = options
+        Dim read As IPlugin.GlassColorizationOptions = _control.Options
         Assert.True(read.UseAeroColorization And read.UseRandomColors)
         Assert.False(read.UseCustomColor Or read.UseImageColor)
         Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), read.GlassCustomColor.ToArgb())
@@ -151,25 +131,25 @@ Public Class ImageItemTests
     <Fact>
     Public Sub APngWallpaperBecomesABmpInTheTempFolder()
         Dim name As String = "png" & Guid.NewGuid().ToString("N")
-        _item.Wallpaper = Ui.SolidImage(Path.Combine(_profile, name & ".png"), Color.Red, Imaging.ImageFormat.Png)
-        Assert.Equal(TempWallpapersPath & name & ".bmp", _item.Wallpaper)
-        Using bmp As Image = Image.FromFile(_item.Wallpaper)
+        _control.Wallpaper = Ui.SolidImage(Path.Combine(_profile, name & ".png"), Color.Red, Imaging.ImageFormat.Png)
+        Assert.Equal(TempWallpapersPath & name & ".bmp", _control.Wallpaper)
+        Using bmp As Image = Image.FromFile(_control.Wallpaper)
             Assert.Equal(Imaging.ImageFormat.Bmp.Guid, bmp.RawFormat.Guid)
         End Using
-        File.Delete(_item.Wallpaper)
+        File.Delete(_control.Wallpaper)
     End Sub
 
     <Fact>
     Public Sub ShowsAndHidesTheGlassOptionsAndIsRemoved()
-        Dim details As KryptonLinkLabel = Ui.Find(Of KryptonLinkLabel)(_item, "lnkDetails")
+        Dim details As KryptonLinkLabel = Ui.Find(Of KryptonLinkLabel)(_control, "lnkDetails")
         Ui.ClickLink(details)
-        Assert.True(_item.gccOptions.Visible)
+        Assert.True(_control.gccOptions.Visible)
         Ui.ClickLink(details)
-        Assert.False(_item.gccOptions.Visible)
+        Assert.False(_control.gccOptions.Visible)
 
         Dim removed As Boolean = False
-        AddHandler _item.Removed, Sub(sender, e) removed = True
-        Ui.ClickLink(Ui.Find(Of LinkLabel)(_item, "lnkDelete"))
+        AddHandler _control.Removed, Sub(sender, e) removed = True
+        Ui.ClickLink(Ui.Find(Of LinkLabel)(_control, "lnkDelete"))
         Assert.True(removed)
     End Sub
 End Class
