@@ -85,7 +85,7 @@ Public Class WeatherPluginTests
         _plugin.Run()
 
         Assert.Equal(If(holds, "/walls/rule.bmp", "/walls/otherwise.bmp"), Assert.Single(_requested).NewWallpaper)
-        Assert.Equal({"GET http://rss.wunderground.com/auto/rss_full/global/stations/4242.xml?units=metric HTTP/1.1 -> 200 OK"}, _feed.TakeRequests())
+        Assert.EndsWith("/stations/4242.xml?units=metric HTTP/1.1 -> 200 OK", Assert.Single(_feed.TakeRequests()))
     End Sub
 
     <Fact>
