@@ -21,11 +21,7 @@ Public Module Profile
     ''' program's first start leaves them.
     ''' </summary>
     Public Sub UseEnglish(ByVal folder As String)
-        For Each source As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "Languages"), "*.xml", SearchOption.AllDirectories)
-            Dim target As String = Path.Combine(LanguagesFolder(folder), source.Substring(Path.Combine(Application.StartupPath, "Languages").Length + 1))
-            Directory.CreateDirectory(Path.GetDirectoryName(target))
-            File.Copy(source, target)
-        Next
+        Swex.Main.CopyDirectory(Path.Combine(Application.StartupPath, "Languages"), LanguagesFolder(folder))
         File.WriteAllText(SWPPlugin.Shared.PluginsSettingsPath & "SmartWallpaper.xml", "<ApplicationSettings><Language Name=""English""/></ApplicationSettings>")
     End Sub
 
