@@ -535,6 +535,9 @@ Public Class frmMain
         ' is already set.
         fCanExit = True
         SaveLocalSettings()
+        ' Mono's NotifyIcon is not disposed with the form's components; left to its finalizer,
+        ' it blocks the shutdown trying to leave the tray after the message loop has ended.
+        ntfMain.Dispose()
         Application.Exit()
 
     End Sub

@@ -145,6 +145,7 @@ Public Class ProgramTests
         Dim saved As String = File.ReadAllText([Shared].PluginsSettingsPath & "SmartWallpaper.xml")
         Assert.Contains("<UpdateInterval Value=""25"" />", saved)
         Assert.Contains("<ActivePlugin Name=""SWPPlugin_Weather"" />", saved)
+        Assert.Null(_form.ntfMain.Icon)
     End Sub
 
     <Fact>
