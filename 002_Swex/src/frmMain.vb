@@ -536,7 +536,7 @@ Public Class frmMain
         fCanExit = True
         SaveLocalSettings()
         ' Mono's NotifyIcon is not disposed with the form's components; left to its finalizer,
-        ' it blocks the shutdown trying to leave the tray after the message loop has ended.
+        ' it hangs or crashes the shutdown trying to leave the tray after the message loop has ended.
         ntfMain.Dispose()
         Application.Exit()
 
