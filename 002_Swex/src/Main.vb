@@ -32,12 +32,12 @@ Module Main
             End Set
         End Property
 
-        Private pty_UpdateInterval As Int16
-        Public Property UpdateInterval() As Int16
+        Private pty_UpdateInterval As Int32
+        Public Property UpdateInterval() As Int32
             Get
                 Return pty_UpdateInterval
             End Get
-            Set(ByVal value As Int16)
+            Set(ByVal value As Int32)
                 pty_UpdateInterval = value
             End Set
         End Property
@@ -107,9 +107,8 @@ Module Main
                     Case "ActivePlugin"
                         Locals.ActivePluginName = objXmlTextReader.GetAttribute("Name")
                     Case "UpdateInterval"
-                        ' The attribute text must convert to an Int16 (-32768 to 32767) for CShort
-                        ' to succeed.
-                        Locals.UpdateInterval = CShort(objXmlTextReader.GetAttribute("Value"))
+                        ' The attribute text must convert to an Int32 for CInt to succeed.
+                        Locals.UpdateInterval = CInt(objXmlTextReader.GetAttribute("Value"))
                     Case "Language"
                         Locals.Language = objXmlTextReader.GetAttribute("Name")
                 End Select
@@ -223,6 +222,8 @@ Module Main
         GrfxObj.DrawImage(bm2, _
                           Rectangle.Round(bm1.GetBounds(GraphicsUnit.Pixel)), _
                           0, 0, bm2.Width, bm2.Height, GraphicsUnit.Pixel, ImageAttr)
+        GrfxObj.Dispose()
+        ImageAttr.Dispose()
 
         Return bm3
     End Function
@@ -241,14 +242,13 @@ Module Main
         Try
             Dim Fils() As String
             ' Child names are appended by concatenation, so Dst needs a trailing separator. An
-            ' empty Dst makes this index throw, and the Catch absorbs it, so nothing is copied.
+            ' empty Dst makes this index throw, and the Catch passes that on to the caller.
             If (Dst(Dst.Length - 1) <> Path.DirectorySeparatorChar) Then Dst &= Path.DirectorySeparatorChar
             If (Not Directory.Exists(Dst)) Then Directory.CreateDirectory(Dst)
             Fils = Directory.GetFileSystemEntries(Src)
             For Each FileAndFolder As String In Fils
                 If Directory.Exists(FileAndFolder) Then
-                    ' Each recursive call has its own Try, so a failure stops only that subfolder
-                    ' and any entries after it.
+                    ' A failure in a subfolder is passed on and stops the whole copy.
                     CopyDirectory(FileAndFolder, Dst & Path.GetFileName(FileAndFolder))
                 Else
                     ' Existing files at the destination are overwritten.
@@ -256,13 +256,13 @@ Module Main
                 End If
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
     Public Sub DeleteDirectory(ByVal Src As String)
         Try
-            ' Only files are deleted; Src and its subfolders remain as empty folders.
+            ' The files and subfolders go first, then Src itself; a failure is passed on.
             Dim Fils As String() = Directory.GetFileSystemEntries(Src)
             For Each FileAndFolder As String In Fils
                 If Directory.Exists(FileAndFolder) Then
@@ -271,8 +271,9 @@ Module Main
                     File.Delete(FileAndFolder)
                 End If
             Next
+            Directory.Delete(Src)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

@@ -357,7 +357,7 @@ Partial Class frmMain
         'cmnuLanguage
         '
         Me.cmnuLanguage.Font = New System.Drawing.Font("Segoe UI", 9.0!)
-        Me.cmnuLanguage.Name = "cmnuTaskbar"
+        Me.cmnuLanguage.Name = "cmnuLanguage"
         Me.cmnuLanguage.Size = New System.Drawing.Size(61, 4)
         '
         'frmMain

@@ -10,7 +10,7 @@ Imports System.Runtime.CompilerServices
 ''' <remarks></remarks>
 Public Class frmMain
 
-    Private Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Int32, ByVal uParam As Int32, ByVal lpvParam As String, ByVal fuWinIni As Int32) As Int32
+    Private Declare Auto Function SystemParametersInfo Lib "user32" (ByVal uAction As Int32, ByVal uParam As Int32, ByVal lpvParam As String, ByVal fuWinIni As Int32) As Int32
     Private Const SPI_SETDESKTOPWALLPAPER = 20
     Private Const SPIF_UPDATEINIFILE = &H1
     Private Const SPIF_SENDWININICHANGE = &H2
@@ -224,7 +224,7 @@ Public Class frmMain
 
         ' This only stores the value. The timer interval changes only on load or when a plugin is
         ' made active.
-        Locals.UpdateInterval = Convert.ToInt16(udInterval.Value)
+        Locals.UpdateInterval = Convert.ToInt32(udInterval.Value)
 
     End Sub
 
@@ -266,7 +266,13 @@ Public Class frmMain
         SheetControl.ReadData()
 
         'Verberg huidige contents
+        ' The previous sheet is disposed once it is taken out, so its controls and handles go.
+        Dim OldSheets(pnlContents.Controls.Count - 1) As Control
+        pnlContents.Controls.CopyTo(OldSheets, 0)
         pnlContents.Controls.Clear()
+        For Each OldSheet As Control In OldSheets
+            OldSheet.Dispose()
+        Next
         pnlContents.Controls.Add(DirectCast(SheetControl, System.Windows.Forms.UserControl))
 
 
@@ -398,6 +404,8 @@ Public Class frmMain
 
                 ' LoadPlugin attaches no handlers, so they are added here by hand.
                 ActivePlugin = LoadPlugin(Path.GetFileNameWithoutExtension(SingleDirectory))
+                ' A DLL that fails to load, or has no plugin type, leaves no active plugin.
+                If ActivePlugin Is Nothing Then Exit For
                 ActivePlugin.Enabled = True
 
                 'Voeg handlers toe
@@ -461,14 +469,15 @@ Public Class frmMain
 
     Private Sub Plugin_WallpaperChangeRequested(ByVal sender As IPlugin, ByVal e As IPlugin.IWallpaperChangeRequestedEventArgs)
 
-        ' If the event carries no condition, the last known condition id is kept.
+        ' If the event carries no condition, the last known condition id is kept and the glass
+        ' colour is left as it is.
         If Not IsNothing(e.Condition) Then
             CurrentConditionId = e.Condition.Id
         End If
 
         ActivePlugin.GlobalActiveConditionId = CurrentConditionId
 
-        If Not IsNothing(e.Condition.AeroOptions) Then
+        If Not IsNothing(e.Condition) AndAlso Not IsNothing(e.Condition.AeroOptions) Then
             If e.Condition.AeroOptions.UseAeroColorization Then
                 'Aero is actief
                 Dim MotiveColor As Color
@@ -478,7 +487,9 @@ Public Class frmMain
                     If e.Condition.AeroOptions.UseCustomColor Then
                         MotiveColor = e.Condition.AeroOptions.GlassCustomColor
                     ElseIf e.Condition.AeroOptions.UseImageColor Then
-                        MotiveColor = [Shared].GetMotiveColor(Bitmap.FromFile(e.NewWallpaper))
+                        Using WallpaperImage As Image = Bitmap.FromFile(e.NewWallpaper)
+                            MotiveColor = [Shared].GetMotiveColor(WallpaperImage)
+                        End Using
                     ElseIf e.Condition.AeroOptions.UseRandomColors Then
                         ' NextBytes fills four bytes, but only the first three are used, as red,
                         ' green and blue. FromArgb with three values gives full alpha.

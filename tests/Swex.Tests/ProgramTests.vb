@@ -86,6 +86,19 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub AnActivePluginThatDoesNotLoadLeavesTheStartGoingWithNone()
+        ' A DLL without the plug-in type: the plug-in library itself.
+        Dim broken As String = Path.Combine(Application.StartupPath, "Plugins", "NoPlugin")
+        _cleanUp.Add(broken)
+        Directory.CreateDirectory(broken)
+        File.Copy(Path.Combine(Application.StartupPath, "SWPPlugin.dll"), Path.Combine(broken, "NoPlugin.dll"))
+        WriteSettings("NoPlugin")
+        Start()
+        Assert.Equal("SWPPlugin_Weather", Assert.Single(Buttons()).PluginName)
+        Assert.True(_form.tmrTick.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub MakingAPluginActiveSwitchesTheOtherOff()
         ' A second plug-in: the weather plug-in again, under another folder name.
         Dim copy As String = Path.Combine(Application.StartupPath, "Plugins", "SWPPlugin_Copy")
@@ -140,10 +153,10 @@ Public Class ProgramTests
     Public Sub ExitSavesTheSettings()
         WriteSettings("SWPPlugin_Weather")
         Start()
-        _form.udInterval.Value = 25
+        _form.udInterval.Value = 40000
         _form.mnuExit.PerformClick()
         Dim saved As String = File.ReadAllText([Shared].PluginsSettingsPath & "SmartWallpaper.xml")
-        Assert.Contains("<UpdateInterval Value=""25"" />", saved)
+        Assert.Contains("<UpdateInterval Value=""40000"" />", saved)
         Assert.Contains("<ActivePlugin Name=""SWPPlugin_Weather"" />", saved)
         Assert.Null(_form.ntfMain.Icon)
     End Sub
@@ -161,5 +174,10 @@ Public Class ProgramTests
         Dim recorded As String = StandardError.Capture(Sub() Start())
         Assert.Contains("DwmSetColorizationParameters: colour #0A141E saturation 128 transparency 102 brightness 153" & vbLf, recorded)
         Assert.Contains("SystemParametersInfoA: wallpaper " & wallpaper & vbLf, recorded)
+
+        ' A plug-in may ask for a wallpaper without a rule: the wallpaper is set, the glass left.
+        Dim handler As Reflection.MethodInfo = GetType(frmMain).GetMethod("Plugin_WallpaperChangeRequested", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        recorded = StandardError.Capture(Sub() handler.Invoke(_form, {Nothing, New IPlugin.WallpaperChangeRequestedEventArgs(Nothing, wallpaper)}))
+        Assert.Equal("SystemParametersInfoA: wallpaper " & wallpaper & vbLf, recorded)
     End Sub
 End Class
