@@ -125,7 +125,8 @@ Public Class Plugin
     End Sub
 
     ''' <summary>
-    ''' Returns the first item whose Property matches, or Nothing when none does.
+    ''' Returns the first item whose Property matches, or an empty item (Property Nothing) when none
+    ''' does.
     ''' </summary>
     Private Function GetWeather(ByVal prop As String, ByVal arr As List(Of WeatherController.WeatherItem)) As WeatherController.WeatherItem
         For Each element In arr
@@ -141,13 +142,15 @@ Public Class Plugin
         If CityCode = String.Empty Then Return
         Dim arr As List(Of WeatherController.WeatherItem)
         arr = WeatherController.GetWeather("http://rss.wunderground.com/auto/rss_full/global/stations/" & CityCode & ".xml?units=metric")
-        ' Only the first rule's Property is looked up, and every rule is compared against this one
-        ' reading.
-        Dim readedweather = GetWeather(Conditions(0).Property, arr)
+        ' Each rule is compared against the reading of its own Property; a rule whose Property the
+        ' feed does not hold is skipped.
+        Dim readedweather As WeatherController.WeatherItem
         Dim winner As IPlugin.Condition = Nothing
         ' Rules are tested in list order and the first match wins, so order in the settings file
         ' decides priority.
         For Each item In Me.Conditions
+            readedweather = GetWeather(item.Property, arr)
+            If readedweather.Property Is Nothing Then Continue For
             Select Case item.Action
                 Case IPlugin.ICondition.CompareAction.Equal
                     ' Equal and NotEqual compare the text as is, with no numeric conversion.

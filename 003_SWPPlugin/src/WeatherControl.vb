@@ -115,6 +115,6 @@ Public Class WeatherControl
         pnlBottom.CreateControl()
 
         Me.Controls.Add(pnlBottom)
-        Me.Height += 12
+        Me.Height += pnlBottom.Height
     End Sub
 End Class

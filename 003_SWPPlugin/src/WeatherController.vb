@@ -66,11 +66,11 @@ Public Class WeatherController
                                     Select Case MySubArray
                                         Case "Temperature"
                                             Try
-                                                ' CInt converts with the current culture, rounding
-                                                ' half to even; on failure the dot is swapped for a
-                                                ' comma and retried, and a second failure ends the
-                                                ' whole parse.
-                                                MyValue = CStr(CInt(Split(MyValue, "&")(0)))
+                                                ' The feed writes a decimal dot, so the number is read
+                                                ' culture-invariant and rounded half to even; on
+                                                ' failure the dot is swapped for a comma and retried,
+                                                ' and a second failure ends the whole parse.
+                                                MyValue = CStr(CInt(Double.Parse(Split(MyValue, "&")(0), Globalization.CultureInfo.InvariantCulture)))
                                             Catch
                                                 MyValue = CStr(CInt(Replace(Split(MyValue, "&")(0), ".", ",")))
                                             End Try
@@ -78,13 +78,13 @@ Public Class WeatherController
                                             MyValue = Replace(MyValue, "%", String.Empty)
                                         Case "Pressure"
                                             Try
-                                                MyValue = CStr(CInt(Split(MyValue, "hPa")(0)))
+                                                MyValue = CStr(CInt(Double.Parse(Split(MyValue, "hPa")(0), Globalization.CultureInfo.InvariantCulture)))
                                             Catch
                                                 MyValue = CStr(CInt(Replace(Split(MyValue, "hPa")(0), ".", ",")))
                                             End Try
                                         Case "Wind Speed"
                                             Try
-                                                MyValue = CStr(CInt(Split(MyValue, "km/h")(0)))
+                                                MyValue = CStr(CInt(Double.Parse(Split(MyValue, "km/h")(0), Globalization.CultureInfo.InvariantCulture)))
                                             Catch
                                                 MyValue = CStr(CInt(Replace(Split(MyValue, "km/h")(0), ".", ",")))
                                             End Try

@@ -89,6 +89,19 @@ Public Class WeatherPluginTests
     End Sub
 
     <Fact>
+    Public Sub EachRuleIsComparedWithItsOwnReading()
+        WriteSettings("4242",
+            Rule("Temperature", CompareAction.LessThan, "10", "", "/walls/cold.bmp"),
+            Rule("Humidity", CompareAction.MoreThan, "50", "", "/walls/damp.bmp"))
+        _plugin.ReadConditions()
+        _plugin.Run()
+        ' A rule on a reading that the feed does not give holds never.
+        _feed.SetStation("4242", "Humidity: 60%")
+        _plugin.Run()
+        Assert.Equal({"/walls/damp.bmp", "/walls/damp.bmp"}, _requested.ConvertAll(Function(e) e.NewWallpaper))
+    End Sub
+
+    <Fact>
     Public Sub RunAsksNoMoreWhileTheRuleIsActive()
         WriteSettings("4242", Rule("Humidity", CompareAction.MoreThan, "50", "", "/walls/damp.bmp"))
         _plugin.ReadConditions()
@@ -126,6 +139,16 @@ Public Class WeatherPluginTests
         Assert.Equal({"Humidity=60"}, WeatherController.GetWeather(New Uri(feedFile).AbsoluteUri).ConvertAll(Function(item) item.Property & "=" & item.Value))
         File.WriteAllText(feedFile, "<rss><item><description>Humidity: 60%</description>")
         Assert.Empty(WeatherController.GetWeather(New Uri(feedFile).AbsoluteUri))
+
+        ' The feed's decimal dot, where the culture takes the dot for thousands.
+        File.WriteAllText(feedFile, "<rss><item><description>Temperature: 21.5&amp;deg;C | Pressure: 1012.4 hPa</description></item></rss>")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal({"Temperature=22", "Pressure=1012"}, WeatherController.GetWeather(New Uri(feedFile).AbsoluteUri).ConvertAll(Function(item) item.Property & "=" & item.Value))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 End Class
 
