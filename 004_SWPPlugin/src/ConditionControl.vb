@@ -87,7 +87,7 @@ Public Class ConditionControl
 
     Public Property Actions() As List(Of ICondition.CompareAction)
         Get
-            ' This is built on first read and holds all ten actions.
+            ' Unless set, this is built on first read and holds all ten actions.
             If pty_Actions Is Nothing Then
                 pty_Actions = New List(Of ICondition.CompareAction)
                 pty_Actions.Add(ICondition.CompareAction.Equal)
@@ -104,6 +104,7 @@ Public Class ConditionControl
             Return pty_Actions
         End Get
         Set(ByVal value As List(Of ICondition.CompareAction))
+            pty_Actions = value
             ' Clearing removes the designer's items, so the menu shows only the actions passed in.
             cmnuActions.Items.Clear()
             Dim Add As KryptonContextMenuItem
@@ -310,8 +311,9 @@ Public Class ConditionControl
 
         Dim count As Integer = 0
         For Each value As String In EditValues
-            ' The first match wins when edit values repeat.
-            If value = editValue Then Return count
+            ' The first match wins when edit values repeat. The empty entry after the last
+            ' separator is no item.
+            If value = editValue And count < cboValue.Items.Count Then Return count
             count += 1
         Next
         Return -1
@@ -329,8 +331,9 @@ Public Class ConditionControl
 
         Dim count As Integer = 0
         For Each value As String In EditValues
-            ' The first match wins when edit values repeat.
-            If value = editValue Then Return count
+            ' The first match wins when edit values repeat. The empty entry after the last
+            ' separator is no item.
+            If value = editValue And count < cboValue2.Items.Count Then Return count
             count += 1
         Next
         Return -1

@@ -35,12 +35,13 @@ Public Class FileSelector
     End Sub
 
     ''' <summary>
-    ''' Clears the fields directly instead of through FileName, so FileChanged is not raised here.
+    ''' Clears the fields directly instead of through FileName, then raises FileChanged.
     ''' </summary>
     Private Sub cmdClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClear.Click
         pty_FileName = String.Empty
         txtFileName.Text = String.Empty
         txtFileName.Tag = String.Empty
+        RaiseEvent FileChanged(Me, New EventArgs)
     End Sub
 
     Private Sub FileSelector_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -17,7 +17,9 @@ Public Class GlassColorController
             If value = String.Empty Then
                 pnlColor.BackColor = Color.Transparent
             Else
-                pnlColor.BackColor = [Shared].GetMotiveColor(Image.FromFile(value))
+                Using WallpaperImage As Image = Image.FromFile(value)
+                    pnlColor.BackColor = [Shared].GetMotiveColor(WallpaperImage)
+                End Using
                 GlassCustomColor = pnlColor.BackColor
             End If
         End Set
@@ -104,7 +106,9 @@ Public Class GlassColorController
         End Get
         Set(ByVal value As Color)
             cmdColor.Tag = value
+            Dim OldBlock As Image = cmdColor.Values.Image
             cmdColor.Values.Image = GetColorBlock(value)
+            If OldBlock IsNot Nothing Then OldBlock.Dispose()
         End Set
     End Property
 #End Region

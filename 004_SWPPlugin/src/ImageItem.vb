@@ -58,10 +58,9 @@ Public Class ImageItem
     Private pty_Options As New IPlugin.GlassColorizationOptions
     Public Property Options() As IPlugin.GlassColorizationOptions
         Get
-            ' Returns the stored instance itself, refilled from the controller. After Apply to
-            ' All, items share one object, so reading any item's Options overwrites it for all of
-            ' them.
-            Options = pty_Options
+            ' Returns a new instance filled from the controller, so a result kept by a caller is
+            ' not changed by a later read, of this item or of another after Apply to All.
+            Options = New IPlugin.GlassColorizationOptions
             With Options
                 .UseAeroColorization = gccOptions.UseAeroColorization
                 .UseCustomColor = gccOptions.UseCustomColor
@@ -120,7 +119,7 @@ Public Class ImageItem
 
     Private Sub GeneratePreview()
         Try
-            ' An empty path or a load failure leaves the previous thumbnail in place.
+            ' An empty path leaves the previous thumbnail in place; a load failure clears it.
             If Wallpaper = String.Empty Then Return
 
             ' The thumbnail is drawn into a new bitmap, so disposing this one releases the lock
@@ -137,11 +136,14 @@ Public Class ImageItem
                 ' CenterImage keeps the fitted thumbnail's aspect instead of the designer's
                 ' stretch.
                 imgPreview.SizeMode = PictureBoxSizeMode.CenterImage
-                imgPreview.Image = ResizeImage(bm, newSize).Clone
+                Dim OldPreview As Image = imgPreview.Image
+                imgPreview.Image = ResizeImage(bm, newSize)
+                If OldPreview IsNot Nothing Then OldPreview.Dispose()
                 imgPreview.Refresh()
                 bm.Dispose()
             End Using
         Catch ex As Exception
+            imgPreview.Image = Nothing
         End Try
     End Sub
 

@@ -59,6 +59,10 @@ Public Class ConditionControlTests
         _control.Value = "Hail"
         Assert.Equal(-1, list.SelectedIndex)
         Assert.Equal(String.Empty, _control.Value)
+        _control.Value = String.Empty
+        Assert.Equal(-1, list.SelectedIndex)
+        _control.Value2 = String.Empty
+        Assert.Equal(-1, Ui.Find(Of KryptonComboBox)(_control, "cboValue2").SelectedIndex)
     End Sub
 End Class
 
@@ -107,6 +111,7 @@ Public Class FileSelectorTests
         Assert.Equal("sea.png", shown.Text)
         Assert.Equal(1, changes)
         _control.cmdClear.PerformClick()
+        Assert.Equal(2, changes)
         Assert.Equal(String.Empty, _control.FileName)
         Assert.Equal(String.Empty, shown.Text)
     End Sub
@@ -126,6 +131,11 @@ Public Class ImageItemTests
         Assert.False(read.UseCustomColor Or read.UseImageColor)
         Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), read.GlassCustomColor.ToArgb())
         Assert.Equal(New Byte() {30, 40, 50}, New Byte() {read.Opacity, read.Saturation, read.Brightness})
+
+        ' A result once read is the caller's: a later read leaves it as it was.
+        _control.gccOptions.Opacity = 90
+        Assert.Equal(90, _control.Options.Opacity)
+        Assert.Equal(30, read.Opacity)
     End Sub
 
     <Fact>
