@@ -55,7 +55,6 @@ Public Class ImageItem
         End Set
     End Property
 
-    Private pty_Options As New IPlugin.GlassColorizationOptions
     Public Property Options() As IPlugin.GlassColorizationOptions
         Get
             ' Returns a new instance filled from the controller, so a result kept by a caller is
@@ -76,8 +75,6 @@ Public Class ImageItem
             If value Is Nothing Then
                 Throw New ArgumentException("GlassColorizationOptions cannot be null", "Options")
             End If
-
-            pty_Options = value
 
             'Push the new values to the glass color controller
             With gccOptions
