@@ -39,7 +39,7 @@ Partial Class frmMain
         Me.brdTop = New ComponentFactory.Krypton.Toolkit.KryptonBorderEdge()
         Me.cmdSave = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.hdrSettings = New ComponentFactory.Krypton.Toolkit.KryptonHeader()
-        Me.lnkActinePlugin = New ComponentFactory.Krypton.Toolkit.KryptonLinkLabel()
+        Me.lnkActivePlugin = New ComponentFactory.Krypton.Toolkit.KryptonLinkLabel()
         Me.lblActivePlugin = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.pnlTop = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.pnlTime = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
@@ -234,16 +234,16 @@ Partial Class frmMain
         Me.hdrSettings.Values.Heading = "No Plug-In Selected"
         Me.hdrSettings.Values.Image = CType(resources.GetObject("hdrSettings.Values.Image"), System.Drawing.Image)
         '
-        'lnkActinePlugin
+        'lnkActivePlugin
         '
-        Me.lnkActinePlugin.Dock = System.Windows.Forms.DockStyle.Left
-        Me.lnkActinePlugin.Enabled = False
-        Me.lnkActinePlugin.Location = New System.Drawing.Point(89, 0)
-        Me.lnkActinePlugin.Name = "lnkActinePlugin"
-        Me.lnkActinePlugin.Size = New System.Drawing.Size(115, 23)
-        Me.lnkActinePlugin.TabIndex = 9
-        Me.lnkActinePlugin.Tag = "0"
-        Me.lnkActinePlugin.Values.Text = "(no active plug-ins)"
+        Me.lnkActivePlugin.Dock = System.Windows.Forms.DockStyle.Left
+        Me.lnkActivePlugin.Enabled = False
+        Me.lnkActivePlugin.Location = New System.Drawing.Point(89, 0)
+        Me.lnkActivePlugin.Name = "lnkActivePlugin"
+        Me.lnkActivePlugin.Size = New System.Drawing.Size(115, 23)
+        Me.lnkActivePlugin.TabIndex = 9
+        Me.lnkActivePlugin.Tag = "0"
+        Me.lnkActivePlugin.Values.Text = "(no active plug-ins)"
         '
         'lblActivePlugin
         '
@@ -257,7 +257,7 @@ Partial Class frmMain
         'pnlTop
         '
         Me.pnlTop.Controls.Add(Me.pnlTime)
-        Me.pnlTop.Controls.Add(Me.lnkActinePlugin)
+        Me.pnlTop.Controls.Add(Me.lnkActivePlugin)
         Me.pnlTop.Controls.Add(Me.lblActivePlugin)
         Me.pnlTop.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlTop.Location = New System.Drawing.Point(0, 0)
@@ -408,7 +408,7 @@ Partial Class frmMain
     Friend WithEvents hdrPlugins As ComponentFactory.Krypton.Toolkit.KryptonHeader
     Friend WithEvents hdrSettings As ComponentFactory.Krypton.Toolkit.KryptonHeader
     Friend WithEvents pnlSettings As ComponentFactory.Krypton.Toolkit.KryptonPanel
-    Friend WithEvents lnkActinePlugin As ComponentFactory.Krypton.Toolkit.KryptonLinkLabel
+    Friend WithEvents lnkActivePlugin As ComponentFactory.Krypton.Toolkit.KryptonLinkLabel
     Friend WithEvents pnlSheet As ComponentFactory.Krypton.Toolkit.KryptonPanel
     Friend WithEvents pnlActions As ComponentFactory.Krypton.Toolkit.KryptonPanel
     Friend WithEvents brdTop As ComponentFactory.Krypton.Toolkit.KryptonBorderEdge

@@ -91,7 +91,7 @@ Public Class frmMain
             Locals.UpdateInterval = 10
         End If
 
-        lnkActinePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
+        lnkActivePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
         udInterval.Value = CInt(Locals.UpdateInterval)
 
         'Lees de plugins, en zet de enige enabled plugin in command
@@ -104,7 +104,7 @@ Public Class frmMain
         CheckConditions()
 
         'Simuleer het op-click van de actieve plugin
-        lnkActinePlugin_LinkClicked(lnkActinePlugin, New System.EventArgs)
+        lnkActivePlugin_LinkClicked(lnkActivePlugin, New System.EventArgs)
 
         ' Seconds to milliseconds; for example 10 gives 10000. The udInterval maximum of 86400
         ' gives 86400000, which fits an Int32.
@@ -164,8 +164,8 @@ Public Class frmMain
                 AddHandler .MadeDisabled, AddressOf PluginButton_MadeDisabled
 
                 .Active = (Path.GetFileNameWithoutExtension(SingleDirectory) = Locals.ActivePluginName)
-                If .Active Then lnkActinePlugin.Text = plgPlugin.PluginDescription
-                If .Active Then lnkActinePlugin.Enabled = True
+                If .Active Then lnkActivePlugin.Text = plgPlugin.PluginDescription
+                If .Active Then lnkActivePlugin.Enabled = True
                 .PluginDescription = plgPlugin.PluginDescription
 
                 .PluginName = Path.GetFileNameWithoutExtension(SingleDirectory)
@@ -210,7 +210,7 @@ Public Class frmMain
     ''' Verander naar actieve plugin
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub lnkActinePlugin_LinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles lnkActinePlugin.LinkClicked
+    Private Sub lnkActivePlugin_LinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles lnkActivePlugin.LinkClicked
 
         For Each Plb As PluginButton In pnlButtons.Controls
 
@@ -341,10 +341,10 @@ Public Class frmMain
         ActivePlugin.ReadConditions()
         ActivePlugin.Run()
 
-        lnkActinePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
+        lnkActivePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
 
         'Toon plugin
-        lnkActinePlugin.Text = ActivePlugin.PluginDescription
+        lnkActivePlugin.Text = ActivePlugin.PluginDescription
 
         ' Restarting the timer makes the full interval count from the switch and picks up any
         ' value changed in udInterval since the last start.
@@ -367,10 +367,10 @@ Public Class frmMain
         Locals.ActivePluginName = String.Empty
         ActivePlugin = Nothing
 
-        lnkActinePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
+        lnkActivePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
 
         'Toon plugin
-        lnkActinePlugin.Text = MyLanguage.Entry("Preferences_NoActivePlugIns").DisplayName
+        lnkActivePlugin.Text = MyLanguage.Entry("Preferences_NoActivePlugIns").DisplayName
 
     End Sub
 
@@ -586,7 +586,7 @@ Public Class frmMain
         lblSeconds.Text = MyLanguage.Entry("Preferences_Seconds").DisplayName
         ' This resets the active plugin link text. In frmMain_Load it runs before
         ' FillPluginsButtons, which writes the active plugin's description back.
-        lnkActinePlugin.Text = MyLanguage.Entry("Preferences_NoActivePlugIns").DisplayName
+        lnkActivePlugin.Text = MyLanguage.Entry("Preferences_NoActivePlugIns").DisplayName
 
         hdrPlugins.Values.Heading = MyLanguage.Entry("Preferences_PlugIns").DisplayName
         hdrSettings.Values.Description = MyLanguage.Entry("Preferences_PlugInSettings").DisplayName

@@ -76,8 +76,8 @@ Public Class ProgramTests
         Dim button As PluginButton = Assert.Single(Buttons())
         Assert.Equal("SWPPlugin_Weather", button.PluginName)
         Assert.True(button.Active And button.IsSelected)
-        Assert.True(_form.lnkActinePlugin.Enabled)
-        Assert.Equal("Weather Plug-In", _form.lnkActinePlugin.Text)
+        Assert.True(_form.lnkActivePlugin.Enabled)
+        Assert.Equal("Weather Plug-In", _form.lnkActivePlugin.Text)
         Assert.Equal("SWP_Plugin.PropertySheet", Assert.Single(_form.pnlContents.Controls.Cast(Of Control)()).GetType().FullName)
         Assert.Equal("Exit", _form.mnuExit.Text)
         Assert.True(_form.tmrTick.Enabled)
@@ -117,8 +117,8 @@ Public Class ProgramTests
         Assert.Equal("SWPPlugin_Copy", Main.Locals.ActivePluginName)
         other.Active = False
         Assert.Equal(String.Empty, Main.Locals.ActivePluginName)
-        Assert.False(_form.lnkActinePlugin.Enabled)
-        Assert.Equal("(no active plug-ins)", _form.lnkActinePlugin.Text)
+        Assert.False(_form.lnkActivePlugin.Enabled)
+        Assert.Equal("(no active plug-ins)", _form.lnkActivePlugin.Text)
     End Sub
 
     <Fact>
