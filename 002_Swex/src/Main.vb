@@ -80,7 +80,7 @@ Module Main
         objXmlTextWriter.WriteEndElement()
 
         objXmlTextWriter.WriteStartElement("UpdateInterval")
-        objXmlTextWriter.WriteAttributeString("Value", CStr(CInt(Locals.UpdateInterval)))
+        objXmlTextWriter.WriteAttributeString("Value", CStr(Locals.UpdateInterval))
         objXmlTextWriter.WriteEndElement()
 
         objXmlTextWriter.WriteStartElement("Language")

@@ -92,7 +92,7 @@ Public Class frmMain
         End If
 
         lnkActivePlugin.Enabled = (Locals.ActivePluginName <> String.Empty)
-        udInterval.Value = CInt(Locals.UpdateInterval)
+        udInterval.Value = Locals.UpdateInterval
 
         'Lees de plugins, en zet de enige enabled plugin in command
         ReadPlugins()
