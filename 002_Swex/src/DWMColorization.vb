@@ -9,7 +9,7 @@ Public Class DWMColorization
     ''' Fields go to dwmapi in declaration order, so reordering or dropping any, even the two never
     ''' set, changes what the native side reads.
     ''' </summary>
-    Private Structure WDM_COLORIZATION_PARAMS
+    Private Structure DWM_COLORIZATION_PARAMS
 
         Public Color1 As Integer
         Public Color2 As Integer
@@ -33,14 +33,14 @@ Public Class DWMColorization
     ''' Imports a system function from the dwmapi.dll file to allow access to it.
     ''' </summary>
     <DllImport("dwmapi.dll", EntryPoint:="#127", PreserveSig:=False)>
-    Private Shared Sub DwmGetColorizationParameters(ByRef p As WDM_COLORIZATION_PARAMS)
+    Private Shared Sub DwmGetColorizationParameters(ByRef p As DWM_COLORIZATION_PARAMS)
     End Sub
 
     ''' <summary>
     ''' Imports a system function from the dwmapi.dll file to allow access to it.
     ''' </summary>
     <DllImport("dwmapi.dll", EntryPoint:="#131", PreserveSig:=False)>
-    Private Shared Sub DwmSetColorizationParameters(ByRef p As WDM_COLORIZATION_PARAMS, ByVal uUnknown As Integer)
+    Private Shared Sub DwmSetColorizationParameters(ByRef p As DWM_COLORIZATION_PARAMS, ByVal uUnknown As Integer)
     End Sub
 
     Public Shared Function IsCompositionEnabled() As Boolean
@@ -63,7 +63,7 @@ Public Class DWMColorization
         If Not IsCompositionEnabled() Then
             Return
         End If
-        Dim t As New WDM_COLORIZATION_PARAMS
+        Dim t As New DWM_COLORIZATION_PARAMS
         t.Color1 = c.ToArgb()
         t.Color2 = c.ToArgb()
         t.Saturation = Saturation

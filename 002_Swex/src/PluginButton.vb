@@ -67,7 +67,7 @@ Public Class PluginButton
 
 #End Region
 
-#Region "EventHanldings"
+#Region "EventHandlings"
 
     Private Sub chkPlugin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkPlugin.CheckedChanged
 
