@@ -64,7 +64,7 @@ Public Class Plugin
         If Not (IO.File.Exists(path)) Then Return
         Dim reader As New XmlTextReader(path)
         reader.WhitespaceHandling = WhitespaceHandling.None
-        Dim x As IPlugin.Condition = Nothing
+        Dim condition As IPlugin.Condition = Nothing
         Dim options As IPlugin.GlassColorizationOptions
         ' Each Weather element starts a new rule and the previous one is stored; the Aero,
         ' Condition and Image elements fill in the rule most recently started, so they must follow
@@ -75,10 +75,10 @@ Public Class Plugin
                     Case "PluginSettings"
                         CityCode = reader.GetAttribute("CityCode")
                     Case "Weather"
-                        If Not (x Is Nothing) Then
-                            Conditions.Add(x)
+                        If Not (condition Is Nothing) Then
+                            Conditions.Add(condition)
                         End If
-                        x = New IPlugin.Condition
+                        condition = New IPlugin.Condition
                     Case "Aero"
                         options = New IPlugin.GlassColorizationOptions
                         ' When the UseAeroColorization attribute is empty, the rule still gets
@@ -104,23 +104,23 @@ Public Class Plugin
                                 End If
                             End With
                         End If
-                        x.AeroOptions = options
+                        condition.AeroOptions = options
                     Case "Condition"
-                        With x
+                        With condition
                             .Property = reader.GetAttribute("Property")
                             .Action = reader.GetAttribute("CompareAction")
                             .Value = reader.GetAttribute("Value")
                             .Value2 = reader.GetAttribute("Value2")
                         End With
                     Case "Image"
-                        With x
+                        With condition
                             .Wallpaper = reader.GetAttribute("File")
                         End With
                 End Select
             End If
         End While
         ' The last rule has no following Weather element to store it, so it is added here.
-        If Not (x Is Nothing) Then Conditions.Add(x)
+        If Not (condition Is Nothing) Then Conditions.Add(condition)
         reader.Close()
     End Sub
 

@@ -17,7 +17,7 @@ Public Class WeatherController
     ''' returns the items collected so far, which may be none.
     ''' </summary>
     Public Shared Function GetWeather(ByVal URL As String) As List(Of WeatherItem)
-        Dim SharedWeatherList As New List(Of WeatherItem)
+        Dim WeatherList As New List(Of WeatherItem)
         Try
             Dim StartSearch As Boolean = False
             Dim WeatherString As String = String.Empty
@@ -60,10 +60,10 @@ Public Class WeatherController
                                     If InStr(line, ": ") <= 0 Then Continue For
                                     ' Only the text between the first and second ": " becomes the
                                     ' value.
-                                    Dim MySubArray As String = Split(line, ": ")(0)
+                                    Dim MyProperty As String = Split(line, ": ")(0)
                                     Dim MyValue As String = Split(line, ": ")(1)
 
-                                    Select Case MySubArray
+                                    Select Case MyProperty
                                         Case "Temperature"
                                             Try
                                                 ' The feed writes a decimal dot, so the number is read
@@ -90,7 +90,7 @@ Public Class WeatherController
                                             End Try
                                     End Select
                                     ' Labels not matched above are kept with their raw text.
-                                    SharedWeatherList.Add(New WeatherItem(MySubArray, MyValue))
+                                    WeatherList.Add(New WeatherItem(MyProperty, MyValue))
                                 Next
                             End If
                     End Select
@@ -99,6 +99,6 @@ Public Class WeatherController
             stream.Close()
         Catch
         End Try
-        Return SharedWeatherList
+        Return WeatherList
     End Function
 End Class
