@@ -101,9 +101,9 @@ Public Class ImageItem
                 Using bm As Image = Bitmap.FromFile(sender.FileName)
                     ' Same base name in the temp folder, so two PNGs with the same name write to
                     ' one BMP.
-                    Dim _ptagNewFilePath As String = TempWallpapersPath & IO.Path.GetFileNameWithoutExtension(sender.FileName) & ".bmp"
-                    bm.Save(_ptagNewFilePath, Drawing.Imaging.ImageFormat.Bmp)
-                    sender.FileName = _ptagNewFilePath
+                    Dim NewFilePath As String = TempWallpapersPath & IO.Path.GetFileNameWithoutExtension(sender.FileName) & ".bmp"
+                    bm.Save(NewFilePath, Drawing.Imaging.ImageFormat.Bmp)
+                    sender.FileName = NewFilePath
                 End Using
             End If
 
