@@ -144,60 +144,60 @@ Public Class Plugin
         arr = WeatherController.GetWeather("http://rss.wunderground.com/auto/rss_full/global/stations/" & CityCode & ".xml?units=metric")
         ' Each rule is compared against the reading of its own Property; a rule whose Property the
         ' feed does not hold is skipped.
-        Dim readedweather As WeatherController.WeatherItem
+        Dim reading As WeatherController.WeatherItem
         Dim winner As IPlugin.Condition = Nothing
         ' Rules are tested in list order and the first match wins, so order in the settings file
         ' decides priority.
         For Each item In Me.Conditions
-            readedweather = GetWeather(item.Property, arr)
-            If readedweather.Property Is Nothing Then Continue For
+            reading = GetWeather(item.Property, arr)
+            If reading.Property Is Nothing Then Continue For
             Select Case item.Action
                 Case IPlugin.ICondition.CompareAction.Equal
                     ' Equal and NotEqual compare the text as is, with no numeric conversion.
-                    If readedweather.Value = item.Value Then
+                    If reading.Value = item.Value Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.NotEqual
-                    If readedweather.Value <> item.Value Then
+                    If reading.Value <> item.Value Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.LessOrEqual
                     ' CInt rounds to the nearest even integer on .5, so "21.5" becomes 22 and
                     ' "22.5" becomes 22; non-numeric text throws InvalidCastException.
-                    If CInt(readedweather.Value) <= CInt(item.Value) Then
+                    If CInt(reading.Value) <= CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.LessThan
-                    If CInt(readedweather.Value) < CInt(item.Value) Then
+                    If CInt(reading.Value) < CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.MoreOrEqual
-                    If CInt(readedweather.Value) >= CInt(item.Value) Then
+                    If CInt(reading.Value) >= CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.MoreThan
-                    If CInt(readedweather.Value) > CInt(item.Value) Then
+                    If CInt(reading.Value) > CInt(item.Value) Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.Between
                     ' Inclusive at both ends: with Value 10 and Value2 20, readings 10 and 20 both
                     ' match.
-                    If CInt(readedweather.Value) >= CInt(item.Value) And _
-                    CInt(readedweather.Value) <= CInt(item.Value2) Then
+                    If CInt(reading.Value) >= CInt(item.Value) And _
+                    CInt(reading.Value) <= CInt(item.Value2) Then
                         winner = item
                         Exit For
                     End If
                 Case IPlugin.ICondition.CompareAction.NotBetween
                     ' Matches only outside the inclusive range, e.g. 9 or 21 for Value 10 and
                     ' Value2 20.
-                    If Not (CInt(readedweather.Value) >= CInt(item.Value) And _
-                    CInt(readedweather.Value) <= CInt(item.Value2)) Then
+                    If Not (CInt(reading.Value) >= CInt(item.Value) And _
+                    CInt(reading.Value) <= CInt(item.Value2)) Then
                         winner = item
                         Exit For
                     End If
